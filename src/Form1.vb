@@ -153,7 +153,7 @@ Public Class Form1
         If (e.KeyChar < "0"c Or "9"c < e.KeyChar) Then
             e.Handled = True
         End If
-        If (e.KeyChar = "-"c Or e.KeyChar < ControlChars.Space) Then
+        If (e.KeyChar = "-"c Or e.KeyChar < " "c) Then
             e.Handled = False
         End If
     End Sub
@@ -248,7 +248,7 @@ Public Class Form1
 
     End Sub
 
-    Sub start_dbm()
+    Function start_dbm() As Boolean
         Dim i As Integer
         Dim tmp_f As String = ""
         If nor_on = 1 Then
@@ -256,7 +256,7 @@ Public Class Form1
             ' change, and again at the start of every CAL sweep.
             If cal_cnt = 0 Then
                 MsgBox("CALがまだか、スイープ条件が変更されたため、CALを行ってください")
-                Exit Sub
+                Return False
             Else
                 nor_cnt = 0
             End If
@@ -267,7 +267,7 @@ Public Class Form1
         ' division below never has a zero divisor.
         If sweep_step_f >= (stop_f - start_f) Then
             MsgBox("ステップ周波数がスイープ範囲よりも、大きくなっています。")
-            Exit Sub
+            Return False
         End If
 
         ' The "/" result is rounded to Integer, so a span that is not a whole number of steps
@@ -306,8 +306,8 @@ Public Class Form1
 
         sweep_step_cnt = 0
         dds_out_f = start_f
-
-    End Sub
+        Return True
+    End Function
     Sub start_zero()
         dds_out_f = start_f
 
@@ -341,7 +341,11 @@ Public Class Form1
         End Try
 
         If zero_on = 0 Then
-            start_dbm()
+            ' A refused sweep closes the port again and starts nothing.
+            If Not start_dbm() Then
+                all_stop()
+                Exit Sub
+            End If
         Else
             start_zero()
         End If
@@ -483,8 +487,8 @@ Public Class Form1
         Dim swr As Double
         Dim reiyyokei As Double
         Dim i As Double
-        ' A click away from a point, or before both markers exist, throws here. The exception is
-        ' ignored, so the readouts keep their last values.
+        ' A click away from a point throws here, and so do ΔHz and ΔdBm until both markers exist. The
+        ' exception is ignored, so the readouts keep their last values.
         Try
             result = Chart1.HitTest(e.X, e.Y)
             If RadioButton7.Checked = True Then
@@ -499,7 +503,7 @@ Public Class Form1
                     swr = (1 + reiyyokei) / (1 - reiyyokei)
                     TextBox14.Text = swr.ToString("F")
                     ' ΔSWR is only computed when the other marker has a finite SWR.
-                    If TextBox13.Text <> "∞" Then
+                    If IsNumeric(TextBox13.Text) Then
                         TextBox5.Text = Math.Abs(TextBox14.Text - TextBox13.Text)
                     End If
                 End If
@@ -520,7 +524,7 @@ Public Class Form1
                     reiyyokei = 10 ^ (i / 20)
                     swr = (1 + reiyyokei) / (1 - reiyyokei)
                     TextBox13.Text = swr.ToString("F")
-                    If TextBox14.Text <> "∞" Then
+                    If IsNumeric(TextBox14.Text) Then
                         TextBox5.Text = Math.Abs(TextBox14.Text - TextBox13.Text)
                     End If
                 End If
