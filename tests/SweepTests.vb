@@ -101,6 +101,7 @@ Public Class SweepTests
                 Dim points As DataPointCollection = form.Chart1.Series(0).Points
                 Assert.Equal(17, points.Count)
                 For i As Integer = 0 To 16
+                    ' The reference plus the filter's response: its level less the generator's -10 dBm.
                     Dim expected As Double = -3 + LowPassLevel(10000000.0 * i) + 10
                     Assert.InRange(points(i).YValues(0), expected - 0.1, expected + 0.1)
                 Next
