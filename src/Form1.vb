@@ -90,6 +90,11 @@ Public Class Form1
             MsgBox("数値を入れてください")
             TextBox2.Text = center_f / unit_f
         End Try
+        ' Start and stop must fit in Integer too, or the centre stays as it was.
+        If Math.Abs(CDbl(center_f)) + (stop_f - start_f) / 2 >= Integer.MaxValue Then
+            MsgBox("数値を入れてください")
+            center_f = start_f + (stop_f - start_f) / 2
+        End If
         ' A new centre keeps the current span. Half of it is placed on each side.
         hosei = (stop_f - start_f) / 2
         start_f = center_f - hosei
@@ -100,7 +105,7 @@ Public Class Form1
 
     End Sub
     Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click, TextBox3.Leave
-        Dim tmp_dt As Double
+        Dim tmp_dt As Integer
         Try
             tmp_dt = TextBox3.Text * unit_f
         Catch ex As Exception
@@ -123,7 +128,7 @@ Public Class Form1
     End Sub
 
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click, TextBox4.Leave
-        Dim tmp_dt As Double
+        Dim tmp_dt As Integer
         Try
             tmp_dt = TextBox4.Text * unit_f
         Catch ex As Exception
@@ -327,6 +332,11 @@ Public Class Form1
             MsgBox("ゼロスパンの場合は、スタート周波数に、0Hz以外を設定してください。")
             Exit Sub
         End If
+        ' With no serial port listed, none is selected.
+        If ComboBox1.SelectedItem Is Nothing Then
+            MsgBox("COMポートがオープンできません。")
+            Exit Sub
+        End If
         SerialPort1.PortName = ComboBox1.SelectedItem.ToString
         If SerialPort1.IsOpen = True Then
             SerialPort1.Close()
@@ -352,6 +362,9 @@ Public Class Form1
 
         x_axi_set()
         Chart1.Series(0).Points.Clear()
+        ' The cleared points took their markers with them.
+        mark_point1 = -1
+        mark_point2 = -1
         ' These are locked during a run so that mode, CAL/NOR and export cannot change mid-sweep.
         Button6.Enabled = False
         RadioButton4.Enabled = False
@@ -405,6 +418,8 @@ Public Class Form1
                 nor_cnt = 0
                 dds_out_f = start_f
                 Chart1.Series(0).Points.Clear()
+                mark_point1 = -1
+                mark_point2 = -1
             Else
                 all_stop()
             End If
@@ -419,6 +434,8 @@ Public Class Form1
         If zero_time > zero_time_max * 1000 Then
             If CheckBox2.Checked = True Then
                 Chart1.Series(0).Points.Clear()
+                mark_point1 = -1
+                mark_point2 = -1
                 zero_time = 0
             Else
                 all_stop()
@@ -511,8 +528,8 @@ Public Class Form1
                 TextBox7.Text = Chart1.Series(0).Points(result.PointIndex).YValues(0).ToString("F")
                 Chart1.Series(0).Points(result.PointIndex).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
                 ' Only one circle and one cross are shown at a time. The previous point's marker
-                ' is cleared.
-                If mark_point1 <> -1 Then
+                ' is cleared, unless the same point is clicked again.
+                If mark_point1 <> -1 And mark_point1 <> result.PointIndex Then
                     Chart1.Series(0).Points(mark_point1).MarkerStyle = DataVisualization.Charting.MarkerStyle.None
                 End If
                 mark_point1 = result.PointIndex
@@ -531,7 +548,7 @@ Public Class Form1
                 TextBox8.Text = Chart1.Series(0).Points(result.PointIndex).XValue.ToString("F")
                 TextBox9.Text = Chart1.Series(0).Points(result.PointIndex).YValues(0).ToString("F")
                 Chart1.Series(0).Points(result.PointIndex).MarkerStyle = DataVisualization.Charting.MarkerStyle.Cross
-                If mark_point2 <> -1 Then
+                If mark_point2 <> -1 And mark_point2 <> result.PointIndex Then
                     Chart1.Series(0).Points(mark_point2).MarkerStyle = DataVisualization.Charting.MarkerStyle.None
                 End If
                 mark_point2 = result.PointIndex
@@ -588,7 +605,7 @@ Public Class Form1
             Exit Sub
         End If
 
-        Dim sw As System.IO.StreamWriter
+        Dim sw As System.IO.StreamWriter = Nothing
         Dim pt_cnt As Integer
         Dim i As Integer
         Dim x_val As Double
@@ -606,6 +623,11 @@ Public Class Form1
             Next
             sw.Close()
         Catch ex As Exception
+            ' The writer is closed here too. Closing writes what is left, so its error is ignored.
+            Try
+                If sw IsNot Nothing Then sw.Close()
+            Catch
+            End Try
             MsgBox("保存に失敗しました")
         End Try
 

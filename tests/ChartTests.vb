@@ -14,6 +14,7 @@ Public Class ChartTests
                             Raise(form.Chart1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, CInt(pixel.X), CInt(pixel.Y), 0))
                         End Sub
             click(10, -20)
+            click(10, -20)
             Assert.Equal({"10.00", "-20.00", "1.22"}, {form.TextBox6.Text, form.TextBox7.Text, form.TextBox14.Text})
             Assert.Equal(MarkerStyle.Circle, points(0).MarkerStyle)
 
@@ -31,6 +32,16 @@ Public Class ChartTests
             click(15, -60)
             Assert.Equal({"30.00", "0.00", "∞"}, {form.TextBox6.Text, form.TextBox7.Text, form.TextBox14.Text})
             Assert.Equal(New MarkerStyle() {MarkerStyle.None, MarkerStyle.Cross, MarkerStyle.Circle}, points.Select(Function(p) p.MarkerStyle).ToArray())
+
+            ' A new sweep of two points: the circle's old index, 2, is gone with the old points.
+            form.ComboBox1.SelectedIndex = form.ComboBox1.Items.Add("/dev/ttyACM0")
+            form.NumericUpDown1.Value = 120
+            Using New Device()
+                Sweep(form)
+            End Using
+            click(0, -80)
+            Assert.Equal({"0.00", "20"}, {form.TextBox6.Text, form.TextBox10.Text})
+            Assert.Equal(MarkerStyle.Circle, points(0).MarkerStyle)
         End Using
     End Sub
 

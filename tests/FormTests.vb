@@ -70,6 +70,10 @@ Public Class FormTests
             Dim axis As Axis = form.Chart1.ChartAreas(0).AxisX
             Assert.Equal({"20", "180"}, {form.TextBox3.Text, form.TextBox4.Text})
             Assert.Equal({20.0, 180.0, 8.0}, {axis.Minimum, axis.Maximum, axis.Interval})
+            ' A stop above 2147 MHz does not fit in Integer.
+            form.TextBox2.Text = "2100"
+            Assert.Equal({NotANumber}, Answering(AddressOf form.Button2.PerformClick))
+            Assert.Equal({"100", "20", "180"}, {form.TextBox2.Text, form.TextBox3.Text, form.TextBox4.Text})
         End Using
     End Sub
 
@@ -78,6 +82,9 @@ Public Class FormTests
         Using form As Form1 = ShowForm()
             form.TextBox3.Text = "160"
             Assert.Equal({"ストップ周波数より小さくしてください"}, Answering(AddressOf form.Button3.PerformClick))
+            Assert.Equal("0", form.TextBox3.Text)
+            form.TextBox3.Text = "-3000"
+            Assert.Equal({NotANumber}, Answering(AddressOf form.Button3.PerformClick))
             Assert.Equal("0", form.TextBox3.Text)
             form.TextBox3.Text = "40"
             form.Button3.PerformClick()
@@ -92,6 +99,9 @@ Public Class FormTests
         Using form As Form1 = ShowForm()
             form.TextBox4.Text = "0"
             Assert.Equal({"スタート周波数より大きくしてください"}, Answering(AddressOf form.Button4.PerformClick))
+            Assert.Equal("160", form.TextBox4.Text)
+            form.TextBox4.Text = "3000"
+            Assert.Equal({NotANumber}, Answering(AddressOf form.Button4.PerformClick))
             Assert.Equal("160", form.TextBox4.Text)
             form.TextBox4.Text = "100"
             form.Button4.PerformClick()

@@ -4,6 +4,10 @@ Public Class SweepTests
     <Fact>
     Sub SweepPlotsTheDevicesLevels()
         Using device As New Device("--lowpass 50000000"), form As Form1 = ShowForm()
+            ' No port listed, as on a machine without serial ports, and then one that cannot be opened.
+            form.ComboBox1.Items.Clear()
+            Assert.Equal({"COMポートがオープンできません。"}, Answering(AddressOf form.Button6.PerformClick))
+            form.ComboBox1.Items.Add("/dev/ttyACM0")
             form.ComboBox1.SelectedIndex = form.ComboBox1.Items.Add("/dev/ttyACM9")
             Assert.Equal({"COMポートがオープンできません。"}, Answering(AddressOf form.Button6.PerformClick))
             Assert.False(form.Timer1.Enabled)
