@@ -502,22 +502,22 @@ Public Class Form1
 
         Dim result As System.Windows.Forms.DataVisualization.Charting.HitTestResult
         Dim swr As Double
-        Dim reiyyokei As Double
-        Dim i As Double
+        Dim refl_coef As Double
+        Dim y_val As Double
         ' A click away from a point throws here, and so do ΔHz and ΔdBm until both markers exist. The
         ' exception is ignored, so the readouts keep their last values.
         Try
             result = Chart1.HitTest(e.X, e.Y)
             If RadioButton7.Checked = True Then
-                i = Chart1.Series(0).Points(result.PointIndex).YValues(0)
-                If i >= 0 Then
+                y_val = Chart1.Series(0).Points(result.PointIndex).YValues(0)
+                If y_val >= 0 Then
                     TextBox14.Text = "∞"
                 Else
                     ' Y is taken as return loss in dB. For -20 dB the reflection coefficient is
                     ' 10^(-1) = 0.1, and SWR = 1.1 / 0.9 = 1.22. At 0 dB or above the coefficient
                     ' is 1 or more, so "∞" is shown.
-                    reiyyokei = 10 ^ (i / 20)
-                    swr = (1 + reiyyokei) / (1 - reiyyokei)
+                    refl_coef = 10 ^ (y_val / 20)
+                    swr = (1 + refl_coef) / (1 - refl_coef)
                     TextBox14.Text = swr.ToString("F")
                     ' ΔSWR is only computed when the other marker has a finite SWR.
                     If IsNumeric(TextBox13.Text) Then
@@ -534,12 +534,12 @@ Public Class Form1
                 End If
                 mark_point1 = result.PointIndex
             Else
-                i = Chart1.Series(0).Points(result.PointIndex).YValues(0)
-                If i >= 0 Then
+                y_val = Chart1.Series(0).Points(result.PointIndex).YValues(0)
+                If y_val >= 0 Then
                     TextBox13.Text = "∞"
                 Else
-                    reiyyokei = 10 ^ (i / 20)
-                    swr = (1 + reiyyokei) / (1 - reiyyokei)
+                    refl_coef = 10 ^ (y_val / 20)
+                    swr = (1 + refl_coef) / (1 - refl_coef)
                     TextBox13.Text = swr.ToString("F")
                     If IsNumeric(TextBox14.Text) Then
                         TextBox5.Text = Math.Abs(TextBox14.Text - TextBox13.Text)
