@@ -255,7 +255,6 @@ Public Class Form1
 
     Function start_dbm() As Boolean
         Dim i As Integer
-        Dim tmp_f As String = ""
         If nor_on = 1 Then
             ' NOR needs a finished CAL sweep. cal_cnt is cleared whenever centre, start or stop
             ' change, and again at the start of every CAL sweep.
@@ -406,7 +405,7 @@ Public Class Form1
             nor_cnt = nor_cnt + 1
         End If
         ' X is plotted in the chosen unit, while dds_out_f itself stays in Hz.
-        Chart1.Series(0).Points.AddXY(CDbl(dds_out_f / unit_f), ydt)
+        Chart1.Series(0).Points.AddXY(dds_out_f / unit_f, ydt)
         dds_out_f += sweep_step_f
 
         sweep_step_cnt = sweep_step_cnt + 1
