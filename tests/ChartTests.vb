@@ -1,4 +1,4 @@
-' Job 17: the markers, set by a click on the trace.
+' The markers, set by a click on the trace.
 Public Class ChartTests
 
     <Fact>

@@ -1,4 +1,4 @@
-' Jobs 1 to 9 and 19: the main window, its settings and the exit.
+' The main window, its settings and the exit.
 Public Class FormTests
     Const NotANumber As String = "数値を入れてください"
 

@@ -1,4 +1,4 @@
-' Jobs 10 to 16, 18 and 20: sweeps through SerialPort1 with the sweep device stand-in on /dev/ttyACM0.
+' Sweeps through SerialPort1 with the sweep device stand-in on /dev/ttyACM0, and their CSV save.
 Public Class SweepTests
 
     <Fact>
